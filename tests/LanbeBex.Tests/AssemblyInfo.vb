@@ -1,0 +1,2 @@
+<Assembly: NUnit.Framework.Apartment(Threading.ApartmentState.STA)>
+<Assembly: NUnit.Framework.NonParallelizable>
