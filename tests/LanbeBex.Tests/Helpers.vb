@@ -90,6 +90,26 @@ Public MustInherit Class FormTest
         Return f
     End Function
 
+    ''' <summary>A click on a grid row, as the screens' grdView_Click handlers receive it.</summary>
+    Protected Shared Sub ClickRow(ByVal grid As DataGridView, ByVal index As Integer)
+        grid.CurrentCell = grid.Rows(index).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        grid.Rows(index).Selected = True
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>What a print button sends to the printer (the Excel stand-in's standard output).</summary>
+    Protected Shared Function Printed(ByVal print As Action) As String
+        Dim saved As IO.TextWriter = Console.Out
+        Dim paper As New IO.StringWriter
+        Console.SetOut(paper)
+        Try
+            print()
+        Finally
+            Console.SetOut(saved)
+        End Try
+        Return paper.ToString
+    End Function
+
     ''' <summary>Arranges or reads rows in the database; the values fill the ? marks in order.</summary>
     Protected Shared Function Query(ByVal sql As String, ByVal ParamArray values As Object()) As DataTable
         Using cn As New SqliteConnection("Data Source=" & DbPath), da As New SqliteDataAdapter(Command(sql, cn, values))
