@@ -109,8 +109,6 @@ Namespace Global.System.Data.OleDb
             Dim cmd As New SqliteCommand(sql, _connection.Inner)
             For i As Integer = 0 To names.Count - 1
                 Dim value As Object = If(i < Parameters.Values.Count, Parameters.Values(i), DBNull.Value)
-                ' Amounts are whole yen: SQLite keeps them as integers.
-                If TypeOf value Is Decimal Then value = Convert.ToInt64(value)
                 cmd.Parameters.AddWithValue("@p" & i.ToString, value)
             Next
             Return cmd
