@@ -75,6 +75,7 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly _sql As String
         Private ReadOnly _connection As OleDbConnection
         Public ReadOnly Parameters As New OleDbParameterCollection
+        ''' <summary>SQLite's transaction covers its whole connection: the command needs no more.</summary>
         Public Property Transaction As OleDbTransaction
 
         Public Sub New(ByVal sql As String, ByVal connection As OleDbConnection)
@@ -108,8 +109,7 @@ Namespace Global.System.Data.OleDb
                 End Function, RegexOptions.IgnoreCase)
             Dim cmd As New SqliteCommand(sql, _connection.Inner)
             For i As Integer = 0 To names.Count - 1
-                Dim value As Object = If(i < Parameters.Values.Count, Parameters.Values(i), DBNull.Value)
-                cmd.Parameters.AddWithValue("@p" & i.ToString, value)
+                cmd.Parameters.AddWithValue("@p" & i.ToString, Parameters.Values(i))
             Next
             Return cmd
         End Function
