@@ -21,6 +21,7 @@ Public Class MenuTests
     Public Sub EachButtonOpensItsScreenAndClosingItBringsTheMenuBack()
         Dim m As F1000_Menu = Menu
         m.Show()
+        Assert.That(m.Text, Iz.EqualTo("青色申告用簡易会計ソフト (Ver 1.0.0.0)"))
         Dim screens As New Dictionary(Of Button, Type) From {
             {m.btnAMaster, GetType(F2010_AccountMaster)}, {m.btnInitialSet, GetType(F3000_InitialSet)},
             {m.btnJournal, GetType(F3010_Journal)}, {m.btnCommute, GetType(F3020_Commute)},
