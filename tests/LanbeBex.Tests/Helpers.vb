@@ -14,7 +14,7 @@ Public MustInherit Class FormTest
     Protected Shared OnDialog As Action(Of Form)
     Private Shared _timer As Timer
     Private Shared ReadOnly _handled As New List(Of Form)
-    Private Shared ReadOnly _boxField As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.MessageBox+MessageBoxForm")
+    Private Shared ReadOnly _messageBoxType As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.MessageBox+MessageBoxForm")
 
     Protected Shared ReadOnly Property DbPath As String
         Get
@@ -68,10 +68,10 @@ Public MustInherit Class FormTest
 
     Private Shared Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
-            If f.GetType() Is _boxField Then
+            If f.GetType() Is _messageBoxType Then
                 If f.DialogResult <> DialogResult.None Then Continue For
-                Messages.Add(CStr(_boxField.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                Dim buttons = CType(_boxField.GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), MessageBoxButtons)
+                Messages.Add(CStr(_messageBoxType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                Dim buttons = CType(_messageBoxType.GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), MessageBoxButtons)
                 f.DialogResult = If(buttons = MessageBoxButtons.OKCancel AndAlso Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
             ElseIf f.Modal AndAlso OnDialog IsNot Nothing AndAlso Not _handled.Contains(f) Then
                 _handled.Add(f)
