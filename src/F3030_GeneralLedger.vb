@@ -37,8 +37,8 @@ Public Class F3030_GeneralLedger
 
         '科目コードを取り出す
         code = Me.cbxAccount.Text.Substring(0, CC.CodeLenAccount)
-        ' Skips the code and the ")" that FillCbxAccount puts after it.
-        account = Me.cbxAccount.Text.Substring(CC.CodeLenAccount + 1)
+        ' Skips the code and the ") " that FillCbxAccount puts after it.
+        account = Me.cbxAccount.Text.Substring(CC.CodeLenAccount + 2)
         account = account & "(" & code & ")"
         '年度（見出し用）を取り出す
         Dim year As String = Me.cbxYear.Text

@@ -26,7 +26,7 @@ Public Class LedgerTests
 
         Dim paper As String = Printed(AddressOf f.btnPrint.PerformClick)
         Dim sheet As String() = File.ReadAllLines(CC.FILE_FOLDER & "総勘定元帳.xls")
-        Assert.That(sheet.Take(3), Iz.EqualTo({"総勘定元帳", "勘定科目" & vbTab & " 現金(1010)", "2025年1月1日～2025年12月31日"}))
+        Assert.That(sheet.Take(3), Iz.EqualTo({"総勘定元帳", "勘定科目" & vbTab & "現金(1010)", "2025年1月1日～2025年12月31日"}))
         Assert.That(sheet.Last(), Iz.EqualTo(String.Join(vbTab, {"20250105", "3000", "", "12500", "売上", "売上金"})))
         Assert.That(paper, Does.Contain("12500"))
         Assert.That(Messages, Iz.EqualTo({"印刷を終了しました。"}))
