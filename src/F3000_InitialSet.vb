@@ -516,9 +516,8 @@ Public Class F3000_InitialSet
           adapter.SelectCommand.Parameters.AddWithValue("@type1", TYPE_ASSET)
           Dim table As New DataTable
           adapter.Fill(table)
-          ' SUM over no matching rows returns DBNull, which Convert.ToInt64 cannot convert. The
-          ' catch below then returns False.
-          LsumAsset = Convert.ToInt64(table.Rows(0)("SUMYEN"))
+          ' SUM over no matching rows returns DBNull, which counts as 0.
+          If Not DBNull.Value.Equals(table.Rows(0)("SUMYEN")) Then LsumAsset = Convert.ToInt64(table.Rows(0)("SUMYEN"))
         End Using
 
         '負債合計 + 資本合計
@@ -529,7 +528,7 @@ Public Class F3000_InitialSet
           adapter.SelectCommand.Parameters.AddWithValue("@type22", TYPE_CAPITAL)
           Dim table As New DataTable
           adapter.Fill(table)
-          LsumOther = Convert.ToInt64(table.Rows(0)("SUMYEN"))
+          If Not DBNull.Value.Equals(table.Rows(0)("SUMYEN")) Then LsumOther = Convert.ToInt64(table.Rows(0)("SUMYEN"))
         End Using
       End Using
 

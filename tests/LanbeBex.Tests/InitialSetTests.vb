@@ -77,6 +77,16 @@ Public Class InitialSetTests
     End Sub
 
     <Test>
+    Public Sub LeavingAYearWithNoAssetRowsCountsTheDebitSideAsZero()
+        Exec("INSERT INTO T_期初設定 (年度, 科目C, 金額) VALUES ('2025', '3010', 1000)")
+        Dim f = Open(Of F3000_InitialSet)()
+        f.cbxYear.Text = "2025"
+        f.cbxYear.Text = "2024"
+        Assert.That(Messages, Iz.EqualTo({"借方合計金額：0" & vbCrLf & "貸方合計金額：1,000" & vbCrLf & vbCrLf & "借方と貸方の合計金額が一致しません。"}))
+        Assert.That(f.cbxYear.Text, Iz.EqualTo("2025"))
+    End Sub
+
+    <Test>
     Public Sub RemoveDeletesTheWholeYear()
         Exec("INSERT INTO T_期初設定 (年度, 科目C, 金額) VALUES ('2025', '1010', 0), ('2025', '3010', 0), ('2025', '4010', 0)")
         Dim f = Open(Of F3000_InitialSet)()
