@@ -66,23 +66,15 @@ Public Class InitialSetTests
         Assert.That(Opening("2025").Keys, Iz.EqualTo({"1010"}))
     End Sub
 
-    <Test>
-    Public Sub LeavingAnUnbalancedYearShowsBothTotalsAndStays()
-        Exec("INSERT INTO T_期初設定 (年度, 科目C, 金額) VALUES ('2025', '1010', 1000), ('2025', '3010', 0)")
+    ''' <summary>The second case has no asset rows: its debit side sums to Null and counts as 0.</summary>
+    <TestCase("('2025', '1010', 1000), ('2025', '3010', 0)", "1,000", "0")>
+    <TestCase("('2025', '3010', 1000)", "0", "1,000")>
+    Public Sub LeavingAnUnbalancedYearShowsBothTotalsAndStays(ByVal rows As String, ByVal debit As String, ByVal credit As String)
+        Exec("INSERT INTO T_期初設定 (年度, 科目C, 金額) VALUES " & rows)
         Dim f = Open(Of F3000_InitialSet)()
         f.cbxYear.Text = "2025"
         f.cbxYear.Text = "2024"
-        Assert.That(Messages, Iz.EqualTo({"借方合計金額：1,000" & vbCrLf & "貸方合計金額：0" & vbCrLf & vbCrLf & "借方と貸方の合計金額が一致しません。"}))
-        Assert.That(f.cbxYear.Text, Iz.EqualTo("2025"))
-    End Sub
-
-    <Test>
-    Public Sub LeavingAYearWithNoAssetRowsCountsTheDebitSideAsZero()
-        Exec("INSERT INTO T_期初設定 (年度, 科目C, 金額) VALUES ('2025', '3010', 1000)")
-        Dim f = Open(Of F3000_InitialSet)()
-        f.cbxYear.Text = "2025"
-        f.cbxYear.Text = "2024"
-        Assert.That(Messages, Iz.EqualTo({"借方合計金額：0" & vbCrLf & "貸方合計金額：1,000" & vbCrLf & vbCrLf & "借方と貸方の合計金額が一致しません。"}))
+        Assert.That(Messages, Iz.EqualTo({"借方合計金額：" & debit & vbCrLf & "貸方合計金額：" & credit & vbCrLf & vbCrLf & "借方と貸方の合計金額が一致しません。"}))
         Assert.That(f.cbxYear.Text, Iz.EqualTo("2025"))
     End Sub
 
