@@ -45,12 +45,9 @@ Public Class F9010_RecoverDB
             ' The list holds bare file names, so the full path is rebuilt from the startup folder.
             Dim spn = _apath & SAVE_FOLDER & "\" & lbxDB.SelectedItems(0).ToString
 
-            ' File.Copy without overwrite throws if the target exists, so the live file is removed
-            ' first.
-            If File.Exists(dpn) = True Then
-                File.Delete(dpn)
-            End If
-            File.Copy(spn, dpn)
+            ' The live file is overwritten only by a successful copy, so a backup that cannot be
+            ' read leaves it in place.
+            File.Copy(spn, dpn, True)
 
             CC.ShowMsg("データベースを復元しました。", "INF")
             ' Rebuilding the list clears the selection, so the restore button is disabled to

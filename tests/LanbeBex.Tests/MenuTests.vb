@@ -99,6 +99,24 @@ Public Class MenuTests
     End Sub
 
     <Test>
+    Public Sub RestoreOfABackupGoneSinceListingKeepsTheDatabase()
+        Directory.CreateDirectory(BackupFolder)
+        File.Copy(DbPath, Path.Combine(BackupFolder, "MyAccount20250101.mdb"))
+        AddAccount("1020", "普通預金", "資産", "借")
+        OnDialog = Sub(d As Form)
+                       Dim recover = DirectCast(d, F9010_RecoverDB)
+                       recover.lbxDB.SelectedIndex = 0
+                       File.Delete(Path.Combine(BackupFolder, "MyAccount20250101.mdb"))
+                       recover.btnRecover.PerformClick()
+                       recover.Close()
+                   End Sub
+        Open(Of F9000_Maintenance)().btnRecoverDB.PerformClick()
+
+        Assert.That(Messages(1), Does.StartWith("[RecoverDB]_[btnRecover_Click]"))
+        Assert.That(Scalar("SELECT 科目 FROM T_科目マスタ WHERE 科目C = '1020'"), Iz.EqualTo("普通預金"))
+    End Sub
+
+    <Test>
     Public Sub RestoreWithNoBackupsOffersNothing()
         Dim listed As String() = Nothing
         Dim canRestore As Boolean = True
