@@ -228,6 +228,7 @@ Module M_Main
 
         Catch ex As Exception
             CC.ShowCatchMsg("Main", pro, ex)  '2011/08/31
+            IsSuccess = False
         End Try
 
         Return IsSuccess

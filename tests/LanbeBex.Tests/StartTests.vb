@@ -19,4 +19,11 @@ Public Class StartTests
         Assert.That(Messages, Iz.EqualTo({"科目マスタに、[売上]のコードが見つかりません。"}))
     End Sub
 
+    <Test>
+    Public Sub EmptyBackupLimitStopsTheStart()
+        Exec("UPDATE T_設定 SET IntValue = NULL WHERE Item = 'DBSaveLimit'")
+        Assert.That(GetSettings(), Iz.False)
+        Assert.That(Messages.Single(), Does.StartWith("[Main]_[GetSettings]"))
+    End Sub
+
 End Class
