@@ -115,6 +115,9 @@ Public Class F3100_TBalance
             Me.lblMsg.Text = "[作成]ボタンをクリックしてください"
             Me.lblMsg.Visible = True
             Me.btnCreate.Focus()
+        Else
+            ' The worksheet is still there after a failed delete, so it can be tried again.
+            Me.btnDelete.Enabled = True
         End If
     End Sub
 
@@ -428,6 +431,10 @@ Public Class F3100_TBalance
                 [type](ord) = dtCode.Rows(ord).Item("借貸").ToString
             Next
 
+            ' One transaction for the whole worksheet, so a failure leaves no accounts of the year
+            ' behind and Create can be tried again.
+            Dim trn As OleDbTransaction = cn.BeginTransaction
+
             Try
                 ' T_総勘定元帳 is used as a scratch ledger, rebuilt for one account at a time.
                 For ord = 0 To cnt - 1
@@ -440,6 +447,7 @@ Public Class F3100_TBalance
                     Using da As New OleDbDataAdapter(sql2, cn)
                         da.SelectCommand.Parameters.AddWithValue("@code2", code(ord))
                         da.SelectCommand.Parameters.AddWithValue("@year2", _year)
+                        da.SelectCommand.Transaction = trn   'トランザクション
 
                         Dim dt As New DataTable
                         da.Fill(dt)
@@ -456,6 +464,7 @@ Public Class F3100_TBalance
                     Dim sql3 As String = "DELETE FROM T_総勘定元帳"
 
                     Using cmd As New OleDbCommand(sql3, cn)
+                        cmd.Transaction = trn   'トランザクション
                         cmd.ExecuteNonQuery()
                     End Using
 
@@ -469,6 +478,7 @@ Public Class F3100_TBalance
                     Using cmd As New OleDbCommand(sql4, cn)
                         cmd.Parameters.AddWithValue("@day14", ddate1)
                         cmd.Parameters.AddWithValue("@dini4", dini)
+                        cmd.Transaction = trn   'トランザクション
 
                         cmd.ExecuteNonQuery()
                     End Using
@@ -481,6 +491,7 @@ Public Class F3100_TBalance
                     Using cmd As New OleDbCommand(sql5, cn)
                         cmd.Parameters.AddWithValue("@code5", code(ord))
                         cmd.Parameters.AddWithValue("@year5", _year & "%")
+                        cmd.Transaction = trn   'トランザクション
 
                         cmd.ExecuteNonQuery()
                     End Using
@@ -493,6 +504,7 @@ Public Class F3100_TBalance
                     Using cmd As New OleDbCommand(sql6, cn)
                         cmd.Parameters.AddWithValue("@code6", code(ord))
                         cmd.Parameters.AddWithValue("@year6", _year & "%")
+                        cmd.Transaction = trn   'トランザクション
 
                         cmd.ExecuteNonQuery()
                     End Using
@@ -502,6 +514,7 @@ Public Class F3100_TBalance
                     Dim dZan As Decimal     '残高
 
                     Using da6 As New OleDbDataAdapter(sql7, cn)
+                        da6.SelectCommand.Transaction = trn   'トランザクション
                         Dim dt As New DataTable
                         da6.Fill(dt)
 
@@ -541,14 +554,17 @@ Public Class F3100_TBalance
                         cmd.Parameters.AddWithValue("@year8", _year)
                         cmd.Parameters.AddWithValue("@code8", code(ord))
                         cmd.Parameters.AddWithValue("@dzan8", dZan)
+                        cmd.Transaction = trn   'トランザクション
 
                         cmd.ExecuteNonQuery()
                     End Using
                 Next
 
+                trn.Commit()
                 Return True
 
             Catch ex As Exception
+                trn.Rollback()  'ロールバック
                 CC.ShowCatchMsg(F_NAME, myName, ex)
                 Return False
             End Try
