@@ -68,7 +68,7 @@ Public Class CC
         Dim ix As Integer
         With vdgv
             For ix = 0 To .Rows.Count - 1
-                If .Rows(ix).Cells(vfield).Value.ToString = vdata Then
+                If Convert.ToString(.Rows(ix).Cells(vfield).Value) = vdata Then
                     Exit For
                 End If
             Next

@@ -44,4 +44,14 @@ Public Class CCTests
         Assert.That(CC.IsInteger(""), Iz.False)
     End Sub
 
+    <Test>
+    Public Sub GridRowIndexPassesOverEmptyCells()
+        Using grid As New DataGridView
+            grid.Columns.Add("科目C", "科目C")
+            grid.Rows.Add("1010")
+            Assert.That(CC.GridRowIndex(grid, "科目C", "1010"), Iz.EqualTo(0))
+            Assert.That(CC.GridRowIndex(grid, "科目C", "2010"), Iz.EqualTo(-1))
+        End Using
+    End Sub
+
 End Class
