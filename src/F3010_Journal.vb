@@ -472,6 +472,7 @@ Public Class F3010_Journal
                     If ym1 <> ym2 Then
                         bitemnum = GetMaxNum()
                         If bitemnum.Length = 0 Then
+                            FormEnabled(Me)
                             Return False
                         End If
                     End If
@@ -542,6 +543,7 @@ Public Class F3010_Journal
                 ' ロールバック
                 tran.Rollback()
                 cn.Close()
+                If vUpdate Then lblItemNo.Text = vitemnum
                 FormEnabled(Me)
                 ShowCatchMsg(F_NAME, fn, ex)
                 Return False
