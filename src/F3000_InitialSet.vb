@@ -359,12 +359,14 @@ Public Class F3000_InitialSet
 
     With grdView.Rows(grdView.CurrentRow.Index)
       If grdView.SelectedRows.Count > 0 Then
-        ' Set before changing cbxAccount.Text so cbxAccount_SIChanged skips its lookup. The
+        ' Set before changing cbxAccount.Text so cbxAccount_SIChanged skips its lookup, and
+        ' cleared after it in case the account was already shown and no change fired. The
         ' buttons are enabled afterwards because that handler disables them.
         _gridClicked = True
         Dim strCode As String = .Cells("科目C").Value.ToString
         Dim strAccount As String = .Cells("科目").Value.ToString
         cbxAccount.Text = strCode & ") " & strAccount
+        _gridClicked = False
         txtYen.Text = Convert.ToInt32(.Cells("金額").Value).ToString("#,##0")
         btnUpdate.Enabled = True
         btnDelete.Enabled = True
