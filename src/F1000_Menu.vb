@@ -82,7 +82,7 @@ Public Class F1000_Menu
 
         Try
             ' vpath is joined without a separator, so it must end with one.
-            Dim sFile As String = vpath & "MyAccount.mdb"
+            Dim sFile As String = vpath & CC.ACCESS_DB
             Dim dFile As String = vpath & "opt.mdb"
             ' CompactDatabase needs a destination file that does not exist yet.
             If IO.File.Exists(dFile) = True Then IO.File.Delete(dFile)
@@ -95,7 +95,7 @@ Public Class F1000_Menu
             Dim s As String = CC.Date2Ymd(Date.Now)
             ' The backup name is "MyAccount", then the date text, then ".mdb". CheckBackup expects
             ' that date part to be the 8-character yyyymmdd form.
-            Dim bfile As String = vsfolder & "\" & "MyAccount.mdb".Substring(0, "MyAccount.mdb".Length - 4) & s & ".mdb"
+            Dim bfile As String = vsfolder & "\" & CC.ACCESS_DB.Substring(0, CC.ACCESS_DB.Length - 4) & s & ".mdb"
             ' A second compaction on the same day replaces that day's backup.
             If IO.File.Exists(bfile) = True Then IO.File.Delete(bfile)
             ' The old file must move away before the compacted copy can take its name, because
@@ -118,7 +118,7 @@ Public Class F1000_Menu
         '*************************************************
         Dim fncName As String = New StackFrame(0).GetMethod.Name
 
-        Dim bfn As Integer = "MyAccount.mdb".Length - ".mdb".Length    '9
+        Dim bfn As Integer = CC.ACCESS_DB.Length - ".mdb".Length    '9
         Dim dLen As Integer = "yyyymmdd".Length   '8
 
         Try
@@ -140,7 +140,7 @@ Public Class F1000_Menu
                 s2 = IO.Path.GetFileName(x)                                             'ファイル名
                 ' Only the name length is checked: 13 + 8 = 21 characters. Any 21-character file
                 ' with a valid date at index 9 counts as a backup.
-                If s2.Length = "MyAccount.mdb".Length + dLen Then                                               '判断可
+                If s2.Length = CC.ACCESS_DB.Length + dLen Then                                               '判断可
                     bymd = s2.Substring(bfn, dLen)
                     If CC.Ymd2Date(bymd) <> CC.ERR_DATE Then
                         bseq = Convert.ToInt32(bymd)

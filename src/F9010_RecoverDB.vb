@@ -41,7 +41,7 @@ Public Class F9010_RecoverDB
         End If
 
         Try
-            Dim dpn = CC.FILE_FOLDER & "MyAccount.mdb"
+            Dim dpn = CC.FILE_FOLDER & CC.ACCESS_DB
             ' The list holds bare file names, so the full path is rebuilt from the startup folder.
             Dim spn = _apath & SAVE_FOLDER & "\" & lbxDB.SelectedItems(0).ToString
 
@@ -130,7 +130,7 @@ Public Class F9010_RecoverDB
         lbxDB.Items.Clear()
 
         ' ptn is "MyAccount", the prefix every backup name must start with.
-        Dim ptn As String = Path.GetFileNameWithoutExtension("MyAccount.mdb")
+        Dim ptn As String = Path.GetFileNameWithoutExtension(CC.ACCESS_DB)
         Dim p As String
         Dim s As String = String.Empty
         Dim arr() As String = Directory.GetFiles(vfolder)
@@ -141,7 +141,7 @@ Public Class F9010_RecoverDB
             ' Only names longer than the live file name are kept, so MyAccount.mdb itself is
             ' skipped. For example, "MyAccount_1.mdb" (15 chars) passes, and its first 9 chars
             ' match ptn.
-            If s.Length > "MyAccount.mdb".Length Then
+            If s.Length > CC.ACCESS_DB.Length Then
                 If s.Substring(0, ptn.Length) = ptn Then
                     al.Add(s)
                 End If

@@ -49,7 +49,7 @@ Module M_Main
                 End If
 
                 'DBがあるかチェック
-                Dim dbpn As String = CC.FILE_FOLDER & "MyAccount.mdb"
+                Dim dbpn As String = CC.FILE_FOLDER & CC.ACCESS_DB
                 ' The program exits before any connection is tried if the file is absent.
                 If File.Exists(dbpn) = False Then
                     CC.ShowMsg("DBファイルが所定の場所に見つかりません。", "EXC")
