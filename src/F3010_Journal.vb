@@ -408,7 +408,7 @@ Public Class F3010_Journal
                         ' For example, the first entry of 2024 gets "202400001" and the next gets
                         ' 202400001 + 1 = "202400002". Nine digits still fit in an Integer for
                         ' Integer.Parse.
-                        mxnum = yr + PadLeft0("1", 5)
+                        mxnum = yr + PadLeft0("1", ITEMNUM_FIG)
                     Else
                         Dim n As Integer = Integer.Parse(mxnum) + 1
                         mxnum = n.ToString
@@ -418,7 +418,7 @@ Public Class F3010_Journal
             ' Anything longer than year plus five digits (9 characters) is refused. The empty
             ' string tells callers to abort the add or update.
             If mxnum.Length > _
-             ("2000".Length + 5) Then
+             ("2000".Length + ITEMNUM_FIG) Then
                 ShowMsg("通番の桁数がオーバーフローしました。", "EXC")
                 mxnum = String.Empty
             End If
