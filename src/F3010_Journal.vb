@@ -359,10 +359,8 @@ Public Class F3010_Journal
         Dim vyen As String = txtYen.Text.Trim
         ' One leading minus sign and any thousands separators are removed before the digit check.
         ' For example, "-1,200" is accepted as a negative amount.
-        Dim est As Integer = _
-         If(vyen.Length > 0 AndAlso _
-         vyen.Substring(0, 1) = "-", 1, 0)
-        If est <> 0 Then vyen = vyen.Substring(1)
+        If vyen.Length > 0 AndAlso _
+         vyen.Substring(0, 1) = "-" Then vyen = vyen.Substring(1)
         vyen = vyen.Replace(",", "")
         If cbxDebtor.SelectedIndex < 0 Then
             CC.ShowMsg("借方欄が空欄です。", "EXC")
