@@ -275,7 +275,7 @@ Public Class CC
         'テキストボックスの改行を消去する
         Dim wstr As String
         ' Removes CR+LF pairs only; a lone LF or CR stays.
-        wstr = CStr(vtb.Text.Replace(ControlChars.CrLf, String.Empty))
+        wstr = vtb.Text.Replace(ControlChars.CrLf, String.Empty)
         vtb.Text = wstr
     End Sub
 
@@ -297,14 +297,14 @@ Public Class CC
             .AllowUserToResizeColumns = False
             .AllowUserToResizeRows = False
             .ColumnHeadersHeight = 25
-            .ColumnHeadersHeightSizeMode = CType(DataGridViewColumnHeadersHeightSizeMode.DisableResizing, System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode)
-            .ColumnHeadersDefaultCellStyle.Alignment = CType(DataGridViewContentAlignment.MiddleCenter, System.Windows.Forms.DataGridViewContentAlignment)
+            .ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+            .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             .ColumnHeadersDefaultCellStyle.Font = New Font("ＭＳ ゴシック", 12, FontStyle.Bold)
             .DefaultCellStyle.Font = New Font("ＭＳ ゴシック", 12, FontStyle.Bold)
             .MultiSelect = False
             .ReadOnly = True
             .RowHeadersVisible = False
-            .SelectionMode = CType(DataGridViewSelectionMode.FullRowSelect, DataGridViewSelectionMode)
+            .SelectionMode = DataGridViewSelectionMode.FullRowSelect
             Dim ix As Integer
             For ix = 0 To .Columns.Count - 1
                 .Columns(ix).SortMode = DataGridViewColumnSortMode.NotSortable
