@@ -346,16 +346,12 @@ Public Class F3020_Commute
         Dim xlApp As Excel.Application
         Dim xlBook As Excel.Workbook
         Dim xlSheet As Excel.Worksheet
-        Dim dt As DataTable
         Dim lngEndLine As Integer
 
         If System.IO.File.Exists(WRITE_FLNAME) = False Then
             Call CC.ShowMsg("[" & WRITE_FLNAME & "]が見つかりません。", "EXC")
             Exit Sub
         End If
-
-        '**** データテーブル（交通費）作成
-        dt = vdt
 
         '**** EXCEL初期設定
         xlApp = New Excel.ApplicationClass
@@ -399,12 +395,12 @@ Public Class F3020_Commute
 
                 '**** 交通費（明細）
                 lngEndLine = D_START_LINE
-                If dt.Rows.Count > 0 Then
-                    For i = 0 To dt.Rows.Count - 1
-                        .Cells(D_START_LINE + i, "A") = dt.Rows(i)("年月日")
-                        .Cells(D_START_LINE + i, "B") = dt.Rows(i)("金額")
-                        .Cells(D_START_LINE + i, "C") = dt.Rows(i)("摘要")
-                        .Cells(D_START_LINE + i, "D") = dt.Rows(i)("内訳")
+                If vdt.Rows.Count > 0 Then
+                    For i = 0 To vdt.Rows.Count - 1
+                        .Cells(D_START_LINE + i, "A") = vdt.Rows(i)("年月日")
+                        .Cells(D_START_LINE + i, "B") = vdt.Rows(i)("金額")
+                        .Cells(D_START_LINE + i, "C") = vdt.Rows(i)("摘要")
+                        .Cells(D_START_LINE + i, "D") = vdt.Rows(i)("内訳")
                         lngEndLine = D_START_LINE + i
                     Next i
                 End If

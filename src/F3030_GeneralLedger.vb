@@ -170,8 +170,6 @@ Public Class F3030_GeneralLedger
             Exit Sub
         End If
 
-        Dim dt As System.Data.DataTable = vdt
-
         Dim xlApl As New Excel.Application
         Dim xlBook As Excel.Workbook
         Dim xlSheet As Excel.Worksheet
@@ -216,14 +214,14 @@ Public Class F3030_GeneralLedger
                 Dim row As Integer = 5
                 ' Detail rows start at sheet row 5. Three data rows fill rows 5 to 7, and the
                 ' border range becomes A5:F7.
-                If dt.Rows.Count > 0 Then
-                    For i As Integer = 0 To dt.Rows.Count - 1
-                        .Cells(i + 5, "A") = dt.Rows(i).Item("年月日")
-                        .Cells(i + 5, "B") = dt.Rows(i).Item("借方")
-                        .Cells(i + 5, "C") = dt.Rows(i).Item("貸方")
-                        .Cells(i + 5, "D") = dt.Rows(i).Item("残高")
-                        .Cells(i + 5, "E") = dt.Rows(i).Item("相手科目")
-                        .Cells(i + 5, "F") = dt.Rows(i).Item("摘要")
+                If vdt.Rows.Count > 0 Then
+                    For i As Integer = 0 To vdt.Rows.Count - 1
+                        .Cells(i + 5, "A") = vdt.Rows(i).Item("年月日")
+                        .Cells(i + 5, "B") = vdt.Rows(i).Item("借方")
+                        .Cells(i + 5, "C") = vdt.Rows(i).Item("貸方")
+                        .Cells(i + 5, "D") = vdt.Rows(i).Item("残高")
+                        .Cells(i + 5, "E") = vdt.Rows(i).Item("相手科目")
+                        .Cells(i + 5, "F") = vdt.Rows(i).Item("摘要")
                         row = i + 5
                     Next i
                 End If

@@ -145,7 +145,6 @@ Public Class F3040_CashIO
             ShowMsg("[" & mstrFileG & "]が見つかりません。", "EXC")
             Exit Sub
         End If
-        Dim mdt As DataTable = vdt
 
         Dim mxlApp As New Excel.Application
         Try
@@ -188,14 +187,14 @@ Public Class F3040_CashIO
                 ' Data starts at row 5. With no rows, mIntRow stays 5 and only that row gets
                 ' borders.
                 Dim mIntRow As Integer = 5
-                If mdt.Rows.Count > 0 Then
-                    For mIndex As Integer = 0 To mdt.Rows.Count - 1
-                        .Cells(mIndex + 5, "A") = mdt.Rows(mIndex)("年月日")
-                        .Cells(mIndex + 5, "B") = mdt.Rows(mIndex)("預入")
-                        .Cells(mIndex + 5, "C") = mdt.Rows(mIndex)("引出")
-                        .Cells(mIndex + 5, "D") = mdt.Rows(mIndex)("残高")
-                        .Cells(mIndex + 5, "E") = mdt.Rows(mIndex)("相手科目")
-                        .Cells(mIndex + 5, "F") = mdt.Rows(mIndex)("摘要")
+                If vdt.Rows.Count > 0 Then
+                    For mIndex As Integer = 0 To vdt.Rows.Count - 1
+                        .Cells(mIndex + 5, "A") = vdt.Rows(mIndex)("年月日")
+                        .Cells(mIndex + 5, "B") = vdt.Rows(mIndex)("預入")
+                        .Cells(mIndex + 5, "C") = vdt.Rows(mIndex)("引出")
+                        .Cells(mIndex + 5, "D") = vdt.Rows(mIndex)("残高")
+                        .Cells(mIndex + 5, "E") = vdt.Rows(mIndex)("相手科目")
+                        .Cells(mIndex + 5, "F") = vdt.Rows(mIndex)("摘要")
                         mIntRow = mIndex + 5
                     Next
                 End If
