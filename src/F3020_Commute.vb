@@ -335,10 +335,10 @@ Public Class F3020_Commute
                            ByVal vterm As String)
 
         Dim strErrFunc As String = New StackFrame(0).GetMethod().Name
-        ' READ_FLNAME is the copy that is filled and printed, and WRITE_FLNAME is the template
-        ' that is opened. The template itself is never saved over.
-        Dim READ_FLNAME As String = CC.FILE_FOLDER & "交通費.xls"          ' 書込先フルパスのファイル名
-        Dim WRITE_FLNAME As String = CC.FILE_FOLDER & "交通費原紙.xls"     ' 読込元フルパスのファイル名
+        ' READ_FLNAME is the template that is opened, and WRITE_FLNAME is the copy that is filled
+        ' and printed. The template itself is never saved over.
+        Dim WRITE_FLNAME As String = CC.FILE_FOLDER & "交通費.xls"         ' 書込先フルパスのファイル名
+        Dim READ_FLNAME As String = CC.FILE_FOLDER & "交通費原紙.xls"      ' 読込元フルパスのファイル名
         Const R_START_LINE As Integer = 3                           ' 印刷の対象期間開始行
         Const D_START_LINE As Integer = 5                           ' 明細開始行
 
@@ -348,8 +348,8 @@ Public Class F3020_Commute
         Dim xlSheet As Excel.Worksheet
         Dim lngEndLine As Integer
 
-        If System.IO.File.Exists(WRITE_FLNAME) = False Then
-            Call CC.ShowMsg("[" & WRITE_FLNAME & "]が見つかりません。", "EXC")
+        If System.IO.File.Exists(READ_FLNAME) = False Then
+            Call CC.ShowMsg("[" & READ_FLNAME & "]が見つかりません。", "EXC")
             Exit Sub
         End If
 
@@ -362,7 +362,7 @@ Public Class F3020_Commute
             Try
                 ' An open failure is reported as the template being in use. Excel is quit so no
                 ' hidden instance stays running.
-                xlApp.Workbooks.Open(WRITE_FLNAME)
+                xlApp.Workbooks.Open(READ_FLNAME)
             Catch ex As Exception
                 xlApp.Quit()
                 xlApp = Nothing
@@ -377,7 +377,7 @@ Public Class F3020_Commute
             xlBook = xlApp.ActiveWorkbook
             Try
                 ' Saving under the new name first means the later Save writes only to the copy.
-                xlBook.SaveAs(READ_FLNAME)
+                xlBook.SaveAs(WRITE_FLNAME)
             Catch ex As Exception
                 xlBook.Close()
                 xlBook = Nothing
