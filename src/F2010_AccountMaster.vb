@@ -86,7 +86,7 @@ Public Class F2010_AccountMaster
                 .ParentLeft = Me.Left
                 .ParentTop = Me.Top
                 .Code = txtCode.Text
-                .Name2014 = txtAccount.Text
+                .AccountName = txtAccount.Text
                 .ShowDialog()
 
                 ' Code is read back after the dialog closes. Only a non-empty value reloads the

@@ -33,7 +33,7 @@ Public Class F2014_ACodeAlter
         End Set
     End Property
 
-    Public WriteOnly Property Name2014() As String
+    Public WriteOnly Property AccountName() As String
         Set(ByVal value As String)
             _aname = value
         End Set
