@@ -120,7 +120,7 @@ Public Class F3000_InitialSet
 
   Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
 
-    Dim intYear As String = cbxYear.Text
+    Dim strYear As String = cbxYear.Text
     Dim strAccount As String = cbxAccount.Text
     Dim strCode As String = strAccount.Substring(0, CC.CodeLenAccount)
     Dim mName As String = New StackFrame(0).GetMethod.Name
@@ -137,7 +137,7 @@ Public Class F3000_InitialSet
         Dim query As String = "DELETE FROM T_期初設定 WHERE 年度 = @year AND 科目C = @code"
         Using cmd As New OleDbCommand(query, connection)
           With cmd.Parameters
-            .AddWithValue("@year", intYear)
+            .AddWithValue("@year", strYear)
             .AddWithValue("@code", strCode)
           End With
           cmd.ExecuteNonQuery()
@@ -160,9 +160,9 @@ Public Class F3000_InitialSet
   Private Sub btnRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemove.Click
 
     Dim mName As String = New StackFrame(0).GetMethod.Name
-    Dim intYear As String = cbxYear.Text
+    Dim strYear As String = cbxYear.Text
 
-    Dim strMsg As String = intYear & "年度の期初設定内容を削除します。"
+    Dim strMsg As String = strYear & "年度の期初設定内容を削除します。"
     If CC.MsgCanceled(strMsg) Then Return
 
     Try
@@ -172,7 +172,7 @@ Public Class F3000_InitialSet
         'T_期初設定テーブルレコード削除(DELETE)
         Dim query As String = "DELETE FROM T_期初設定 WHERE 年度 = @year"
         Using cmd As New OleDbCommand(query, connection)
-          cmd.Parameters.AddWithValue("@year", intYear)
+          cmd.Parameters.AddWithValue("@year", strYear)
           cmd.ExecuteNonQuery()
         End Using
 
