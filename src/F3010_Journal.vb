@@ -581,14 +581,14 @@ Public Class F3010_Journal
                 With dt
                     If .Rows.Count > 0 Then
                         Dim i As Integer
-                        Dim code As String, nami As String
+                        Dim code As String, name As String
                         For i = 0 To .Rows.Count - 1
                             code = .Rows(i)("科目C").ToString
-                            nami = .Rows(i)("科目").ToString
+                            name = .Rows(i)("科目").ToString
                             cbxDebtor.Items.Add( _
-                             code + ") " + nami)
+                             code + ") " + name)
                             cbxCreditor.Items.Add( _
-                             code + ") " + nami)
+                             code + ") " + name)
                         Next
                     End If
                 End With
