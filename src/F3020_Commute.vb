@@ -454,7 +454,7 @@ Public Class F3020_Commute
         ' reads the view.
         Const TABLE_NAME As String = "V_交通費1"            'ビュー版
         Dim strErrFunc As String = New StackFrame(0).GetMethod().Name
-        Dim sbSql As String                                         ' SQL文
+        Dim strSql As String                                        ' SQL文
         Dim strYear As String                                       ' 年度
 
         ' The old rows are cleared and the grid is detached before the table is replaced by the
@@ -465,14 +465,14 @@ Public Class F3020_Commute
         End If
 
         strYear = Me.cbxYear.Text
-        sbSql = "SELECT 通番, 年月日, 金額, 相手科目, 摘要, 内訳 " & _
+        strSql = "SELECT 通番, 年月日, 金額, 相手科目, 摘要, 内訳 " & _
                 "FROM " & TABLE_NAME & " " & _
                 "WHERE 年月日 LIKE @year " & _
                 "ORDER BY 年月日, 通番"
 
         Try
             Using cn As New OleDbConnection(CC.CnSt)
-                Dim da As New OleDbDataAdapter(sbSql, cn)
+                Dim da As New OleDbDataAdapter(strSql, cn)
                 ' 年月日 is 8-character yyyymmdd text, so a year prefix plus "%" matches every entry
                 ' of that year.
                 da.SelectCommand.Parameters.AddWithValue("@year", strYear & "%")
