@@ -765,7 +765,7 @@ Public Class F3200_BSPL
             ' Credits to the sales account add and debits to it subtract. For example, credits of
             ' 500,000 and debits of 20,000 store 480,000.
             For month As Integer = 1 To 12
-                Dim yeardash As String = _year & CC.PadLeft0(month.ToString, 2)
+                Dim yearMonth As String = _year & CC.PadLeft0(month.ToString, 2)
                 Dim amount As Decimal = 0
 
                 Dim strSelect1 As String = "SELECT SUM(金額) AS 貸方 " _
@@ -774,7 +774,7 @@ Public Class F3200_BSPL
                                                & " AND 貸方C = @code1"
 
                 Using da1 As New OleDbDataAdapter(strSelect1, _cn)
-                    da1.SelectCommand.Parameters.AddWithValue("@ym1", yeardash & "%")
+                    da1.SelectCommand.Parameters.AddWithValue("@ym1", yearMonth & "%")
                     da1.SelectCommand.Parameters.AddWithValue("@code1", CC.AcCodeSales)
                     Dim dt1 As New DataTable
                     da1.Fill(dt1)
@@ -796,7 +796,7 @@ Public Class F3200_BSPL
                                                & " AND 借方C = @code2"
 
                 Using da2 As New OleDbDataAdapter(strSelect2, _cn)
-                    da2.SelectCommand.Parameters.AddWithValue("@ym2", yeardash & "%")
+                    da2.SelectCommand.Parameters.AddWithValue("@ym2", yearMonth & "%")
                     da2.SelectCommand.Parameters.AddWithValue("@code2", CC.AcCodeSales)
                     Dim dt2 As New DataTable
                     da2.Fill(dt2)
@@ -815,11 +815,11 @@ Public Class F3200_BSPL
                                            & "(@dno3, @month3, @yen3)"
                 ' OleDb binds parameters by position and ignores their names. The AddWithValue
                 ' calls must stay in the same order as the placeholders in the SQL.
-                Using inserCommand As New OleDbCommand(strINSERT, _cn)
-                    inserCommand.Parameters.AddWithValue("@dno3", _year & CC.PadLeft0(month.ToString, LEN_DNO))
-                    inserCommand.Parameters.AddWithValue("@month3", month.ToString)
-                    inserCommand.Parameters.AddWithValue("@yen3", amount)
-                    inserCommand.ExecuteNonQuery()
+                Using insCommand As New OleDbCommand(strINSERT, _cn)
+                    insCommand.Parameters.AddWithValue("@dno3", _year & CC.PadLeft0(month.ToString, LEN_DNO))
+                    insCommand.Parameters.AddWithValue("@month3", month.ToString)
+                    insCommand.Parameters.AddWithValue("@yen3", amount)
+                    insCommand.ExecuteNonQuery()
                 End Using
 
                 totalOnYear += amount
