@@ -708,9 +708,9 @@ Public Class F3000_InitialSet
           Using cmd As New OleDbCommand(query, connection)
             ' OleDb binds parameters by position, not by name. These three fill @year6, @code6 and
             ' @yen in the order they are added, so keep them as year, code, amount.
-            cmd.Parameters.AddWithValue("@year4", stryear)
-            cmd.Parameters.AddWithValue("@code4", CC.AcCodeProfitPY)
-            cmd.Parameters.AddWithValue("@yen4", decNI)
+            cmd.Parameters.AddWithValue("@year6", stryear)
+            cmd.Parameters.AddWithValue("@code6", CC.AcCodeProfitPY)
+            cmd.Parameters.AddWithValue("@yen", decNI)
             cmd.Transaction = trn
             cmd.ExecuteNonQuery()
           End Using

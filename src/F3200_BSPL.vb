@@ -260,9 +260,7 @@ Public Class F3200_BSPL
             Using cn As New OleDbConnection(CC.CnSt)
                 Dim strSelect1 As String = "SELECT DNo FROM T_貸借対照表 WHERE DNo LIKE @year1"
                 Using da As New OleDbDataAdapter(strSelect1, cn)
-                    ' OleDb ignores parameter names, so "year1" without @ still binds to the
-                    ' single placeholder.
-                    da.SelectCommand.Parameters.AddWithValue("year1", _year & "%")
+                    da.SelectCommand.Parameters.AddWithValue("@year1", _year & "%")
                     Dim dt1 As New DataTable
                     da.Fill(dt1)
                     If dt1.Rows.Count = 0 Then Return False
@@ -270,7 +268,7 @@ Public Class F3200_BSPL
 
                 Dim strSelect2 As String = "SELECT DNo FROM T_損益計算書 WHERE DNo LIKE @year2"
                 Using da As New OleDbDataAdapter(strSelect2, cn)
-                    da.SelectCommand.Parameters.AddWithValue("year2", _year & "%")
+                    da.SelectCommand.Parameters.AddWithValue("@year2", _year & "%")
                     Dim dt2 As New DataTable
                     da.Fill(dt2)
                     If dt2.Rows.Count = 0 Then Return False
@@ -278,7 +276,7 @@ Public Class F3200_BSPL
 
                 Dim strSelect3 As String = "SELECT DNo FROM T_月別売上 WHERE DNo LIKE @year3"
                 Using da As New OleDbDataAdapter(strSelect3, cn)
-                    da.SelectCommand.Parameters.AddWithValue("year3", _year & "%")
+                    da.SelectCommand.Parameters.AddWithValue("@year3", _year & "%")
                     Dim dt3 As New DataTable
                     da.Fill(dt3)
                     If dt3.Rows.Count = 0 Then Return False
