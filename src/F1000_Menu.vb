@@ -33,7 +33,7 @@ Public Class F1000_Menu
             Case "btnMaintain"
                 frm = New F9000_Maintenance
             Case Else
-                CC.ShowMsg("工事中　", "EXC")
+                CC.ShowMsg("工事中　", CC.MSG_EXC)
                 Exit Sub
             End Select
 

@@ -56,7 +56,7 @@ Public Class F2010_AccountMaster
 
                     com.ExecuteNonQuery()
 
-                    CC.ShowMsg("登録を終了しました。", "INF")
+                    CC.ShowMsg("登録を終了しました。", CC.MSG_INF)
                     CC.UpdateDB = True
                     ShowGrid()
                     SetFocus2Grid()
@@ -133,7 +133,7 @@ Public Class F2010_AccountMaster
         ' and update do not.
         If IsSpecialCode(code) Then
             Dim msg As String = "このコードは特定の目的に使われるため、削除できません。"
-            CC.ShowMsg(msg, "EXC")
+            CC.ShowMsg(msg, CC.MSG_EXC)
             Exit Sub
         End If
 
@@ -158,7 +158,7 @@ Public Class F2010_AccountMaster
                     com.ExecuteNonQuery()
                 End Using
 
-                CC.ShowMsg("削除を終了しました。", "INF")
+                CC.ShowMsg("削除を終了しました。", CC.MSG_INF)
                 CC.UpdateDB = True
                 ShowGrid()
                 txtCode.Text = String.Empty
@@ -175,7 +175,7 @@ Public Class F2010_AccountMaster
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
 
-        CC.ShowMsg("工事中　", "EXC")
+        CC.ShowMsg("工事中　", CC.MSG_EXC)
 
     End Sub
 
@@ -219,7 +219,7 @@ Public Class F2010_AccountMaster
 
                     com.ExecuteNonQuery()
 
-                    CC.ShowMsg("登録を終了しました。", "INF")
+                    CC.ShowMsg("登録を終了しました。", CC.MSG_INF)
                     CC.UpdateDB = True
                     ShowGrid()
                     SetFocus2Grid()
@@ -407,7 +407,7 @@ Public Class F2010_AccountMaster
 
         If Not (CC.IsDigit(code)) Or code.Length <> CC.CodeLenAccount Then
             Dim vMsg As String = "科目コードは、" & CC.CodeLenAccount.ToString & "桁の整数で入力してください。"
-            CC.ShowMsg(vMsg, "EXC")
+            CC.ShowMsg(vMsg, CC.MSG_EXC)
             ' Cancelling keeps focus in the code box until the code is all digits of the exact
             ' length.
             e.Cancel = True
@@ -435,15 +435,15 @@ Public Class F2010_AccountMaster
         ' Checks run in order. Only the first failure is shown, and focus goes to that field.
         If Not (CC.IsDigit(code)) Or code.Length <> CC.CodeLenAccount Then
             vMsg = "科目コードは、" & CC.CodeLenAccount.ToString & "桁の整数で入力してください。"
-            CC.ShowMsg(vMsg, "EXC")
+            CC.ShowMsg(vMsg, CC.MSG_EXC)
             txtCode.Focus()
         ElseIf name = String.Empty Then
             vMsg = "科目を入力してください。"
-            CC.ShowMsg(vMsg, "EXC")
+            CC.ShowMsg(vMsg, CC.MSG_EXC)
             txtAccount.Focus()
         ElseIf cbxType.Text = String.Empty Then
             vMsg = "種類を入力してください。"
-            CC.ShowMsg(vMsg, "EXC")
+            CC.ShowMsg(vMsg, CC.MSG_EXC)
             cbxType.Focus()
         Else
             ret = True
@@ -486,7 +486,7 @@ Public Class F2010_AccountMaster
             For i As Integer = 0 To msgList.Count - 1
                 msg &= vbCrLf & CC.Space(8) & msgList.Item(i)
             Next i
-            CC.ShowMsg(msg, "EXC")
+            CC.ShowMsg(msg, CC.MSG_EXC)
             Return False
         Else
             msg = "コード [" & vcode & "] を削除します。"

@@ -78,7 +78,7 @@ Public Class F2014_ACodeAlter
                         txtNewCode.BackColor = Color.Red
                         msg = "コード [" & vcode_new & "] は現在使われています。"
                         cn.Close()
-                        CC.ShowMsg(msg, "EXC")
+                        CC.ShowMsg(msg, CC.MSG_EXC)
                         txtNewCode.BackColor = Color.White
                         txtNewCode.Focus()
                         Exit Sub
@@ -107,7 +107,7 @@ Public Class F2014_ACodeAlter
             '変更チェック
             CheckSpecialCode(vcode_old, vcode_new)
 
-            CC.ShowMsg("コード変更を終了しました。", "INF")
+            CC.ShowMsg("コード変更を終了しました。", CC.MSG_INF)
 
             CC.UpdateDB = True
             _code = vcode_new
@@ -160,7 +160,7 @@ Public Class F2014_ACodeAlter
         Dim vcode As String = Me.txtNewCode.Text.Trim
         If Not CC.IsDigit(vcode) Or vcode.Length <> CC.CodeLenAccount Then
             Dim msg As String = "科目コードは、" & CC.CodeLenAccount.ToString & "桁の整数で入力してください。"
-            CC.ShowMsg(msg, "EXC")
+            CC.ShowMsg(msg, CC.MSG_EXC)
             e.Cancel = True
         End If
     End Sub

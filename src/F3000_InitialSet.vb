@@ -43,7 +43,7 @@ Public Class F3000_InitialSet
     Dim strMsg As String = String.Empty
 
     If strMoney.Length = 0 Then
-      CC.ShowMsg("金額を入力してください。", "EXC")
+      CC.ShowMsg("金額を入力してください。", CC.MSG_EXC)
       txtYen.Focus()
       Return
     End If
@@ -83,7 +83,7 @@ Public Class F3000_InitialSet
       connection.Close()
     End Using
 
-    CC.ShowMsg("追加終了。", "INF")
+    CC.ShowMsg("追加終了。", CC.MSG_INF)
     CC.UpdateDB = True
 
     ShowGrid()
@@ -146,7 +146,7 @@ Public Class F3000_InitialSet
         connection.Close()
       End Using
 
-      CC.ShowMsg("削除終了。", "INF")
+      CC.ShowMsg("削除終了。", CC.MSG_INF)
       CC.UpdateDB = True
 
       ShowGrid()
@@ -179,7 +179,7 @@ Public Class F3000_InitialSet
         connection.Close()
       End Using
 
-      CC.ShowMsg("設定削除終了。", "INF")
+      CC.ShowMsg("設定削除終了。", CC.MSG_INF)
       CC.UpdateDB = True
 
       ' ExistData looks at all years. With no rows left anywhere, the form returns to first-year
@@ -213,7 +213,7 @@ Public Class F3000_InitialSet
     Dim strMsg As String
 
     If strMoney.Length = 0 Then
-      CC.ShowMsg("金額を入力してください。", "EXC")
+      CC.ShowMsg("金額を入力してください。", CC.MSG_EXC)
       txtYen.Focus()
       Return
     End If
@@ -245,7 +245,7 @@ Public Class F3000_InitialSet
         connection.Close()
       End Using
 
-      CC.ShowMsg("修正終了。", "INF")
+      CC.ShowMsg("修正終了。", CC.MSG_INF)
       CC.UpdateDB = True
 
       ShowGrid()
@@ -391,7 +391,7 @@ Public Class F3000_InitialSet
       ' A visible grid means this year already has rows, so auto setup is refused and the check is
       ' undone.
       If grdView.Visible Then
-        CC.ShowMsg("当期の期初設定は登録されています。", "EXC")
+        CC.ShowMsg("当期の期初設定は登録されています。", CC.MSG_EXC)
         rdoAuto.Checked = False
         Return
       End If
@@ -415,7 +415,7 @@ Public Class F3000_InitialSet
         grdView.ClearSelection()
         btnRemove.Focus()
       Else
-        CC.ShowMsg("当期の期初設定は未設定です。", "EXC")
+        CC.ShowMsg("当期の期初設定は未設定です。", CC.MSG_EXC)
         rdoRemove.Checked = False
         Return
       End If
@@ -490,7 +490,7 @@ Public Class F3000_InitialSet
     End Using
 
     CC.FormEnabled(Me)
-    CC.ShowMsg("期初設定を終了しました。", "INF")
+    CC.ShowMsg("期初設定を終了しました。", CC.MSG_INF)
     CC.UpdateDB = True
 
     ShowGrid()
@@ -541,7 +541,7 @@ Public Class F3000_InitialSet
       strMsg = "借方合計金額：" & LsumAsset.ToString("#,##0") & _
                vbCrLf & "貸方合計金額：" & LsumOther.ToString("#,##0") & _
                vbCrLf & vbCrLf & "借方と貸方の合計金額が一致しません。"
-      CC.ShowMsg(strMsg, "EXC")
+      CC.ShowMsg(strMsg, CC.MSG_EXC)
       Return False
 
     Catch ex As Exception
@@ -627,7 +627,7 @@ Public Class F3000_InitialSet
         ' Without a prior-year worksheet there is nothing to carry over, so nothing is written.
         If table.Rows.Count = 0 Then
           strMsg = "前年度の精算表が未作成なので、" & stryear & "年度の自動期初設定はできません"
-          CC.ShowMsg(strMsg, "EXC")
+          CC.ShowMsg(strMsg, CC.MSG_EXC)
           connection.Close()
           Return
         End If
@@ -729,7 +729,7 @@ Public Class F3000_InitialSet
     End Using
 
     CC.FormEnabled(Me)
-    CC.ShowMsg("期初設定を終了しました。", "INF")
+    CC.ShowMsg("期初設定を終了しました。", CC.MSG_INF)
     CC.UpdateDB = True
 
     ShowGrid()

@@ -35,7 +35,7 @@ Public Class F3010_Journal
         Dim vitemnum As String = GetMaxNum()
         If vitemnum.Length = 0 Then Exit Sub
         If Not InsertData(False, vitemnum, vdebtor, vcreditor, vyen, vcomplement) Then Exit Sub
-        ShowMsg("追加終了。", "INF")
+        ShowMsg("追加終了。", MSG_INF)
         UpdateDB = True
         ' The chosen accounts are saved before the combos are cleared. The Enter handlers restore
         ' them, so the next entry starts from the same accounts.
@@ -94,7 +94,7 @@ Public Class F3010_Journal
                     cm.ExecuteNonQuery()
                 End Using
                 FormEnabled(Me)
-                ShowMsg("削除を終了しました。", "INF")
+                ShowMsg("削除を終了しました。", MSG_INF)
                 UpdateDB = True
                 ShowGrid()
                 ClearData()
@@ -145,7 +145,7 @@ Public Class F3010_Journal
         Dim vcomplement As String = txtComplement.Text.Trim
         If NGetByteCount(vcomplement) > 30 Then vcomplement = NLeftB(vcomplement, 30, False)
         If Not InsertData(True, vitemnum, vdebtor, vcreditor, vyen, vcomplement) Then Exit Sub
-        ShowMsg("修正終了。", "INF")
+        ShowMsg("修正終了。", MSG_INF)
         UpdateDB = True
         ShowGrid()
         ' This runs after ShowGrid, because the reload replaces the rows that would be selected.
@@ -236,7 +236,7 @@ Public Class F3010_Journal
                 Try
                     dtpJournal.Value = Ymd2Date(ymd)
                 Catch ex As Exception
-                    ShowMsg("年月日が不適切です。", "EXC")
+                    ShowMsg("年月日が不適切です。", MSG_EXC)
                     Exit Sub
                 End Try
                 ' Setting the item number makes lblItemNo_TextChanged switch the form into update
@@ -363,17 +363,17 @@ Public Class F3010_Journal
          vyen.Substring(0, 1) = "-" Then vyen = vyen.Substring(1)
         vyen = vyen.Replace(",", "")
         If cbxDebtor.SelectedIndex < 0 Then
-            CC.ShowMsg("借方欄が空欄です。", "EXC")
+            CC.ShowMsg("借方欄が空欄です。", CC.MSG_EXC)
             cbxDebtor.Focus()
             Return False
         End If
         If cbxCreditor.SelectedIndex < 0 Then
-            CC.ShowMsg("貸方欄が空欄です。", "EXC")
+            CC.ShowMsg("貸方欄が空欄です。", CC.MSG_EXC)
             cbxCreditor.Focus()
             Return False
         End If
         If Not IsDigit(vyen) Then
-            CC.ShowMsg("金額を整数で入力してください。", "EXC")
+            CC.ShowMsg("金額を整数で入力してください。", CC.MSG_EXC)
             txtYen.Focus()
             txtYen.SelectAll()
             Return False
@@ -417,7 +417,7 @@ Public Class F3010_Journal
             ' string tells callers to abort the add or update.
             If mxnum.Length > _
              ("2000".Length + ITEMNUM_FIG) Then
-                ShowMsg("通番の桁数がオーバーフローしました。", "EXC")
+                ShowMsg("通番の桁数がオーバーフローしました。", MSG_EXC)
                 mxnum = String.Empty
             End If
         Catch ex As Exception
@@ -626,7 +626,7 @@ Public Class F3010_Journal
          FILE_FOLDER + "仕訳帳原紙.xls"
         If Not System.IO.File.Exists(ftemp) Then
             ShowMsg(String.Concat( _
-             "[", ftemp, "]が見つかりません。"), "EXC")
+             "[", ftemp, "]が見つかりません。"), MSG_EXC)
             Exit Sub
         End If
         With vdt
@@ -640,7 +640,7 @@ Public Class F3010_Journal
                 Catch ex As Exception
                     exApp.Quit()
                     exApp = Nothing
-                    ShowMsg("[仕訳帳原紙.xls]を閉じてください。", "EXC")
+                    ShowMsg("[仕訳帳原紙.xls]を閉じてください。", MSG_EXC)
                     Exit Sub
                 End Try
                 ' Alerts are off so SaveAs overwrites an existing journal file without asking.
@@ -654,7 +654,7 @@ Public Class F3010_Journal
                     exBook = Nothing
                     exApp.Quit()
                     exApp = Nothing
-                    ShowMsg("[仕訳帳.xls]を閉じてください。", "EXC")
+                    ShowMsg("[仕訳帳.xls]を閉じてください。", MSG_EXC)
                     Exit Sub
                 End Try
                 exApp.DisplayAlerts = True
@@ -692,7 +692,7 @@ Public Class F3010_Journal
                 exApp.DisplayAlerts = True
                 exApp.Quit()
                 exApp = Nothing
-                ShowMsg("印刷を終了しました。", "INF")
+                ShowMsg("印刷を終了しました。", MSG_INF)
             Catch ex As Exception
                 '何らかの原因でExcelを終了できる時になっても終了しなかった場合
                 exApp.DisplayAlerts = False

@@ -154,7 +154,7 @@ Public Class F3020_Commute
                     cm.ExecuteNonQuery()
                 End Using
                 cn.Close()
-                Call CC.ShowMsg("修正終了。", "INF")
+                Call CC.ShowMsg("修正終了。", CC.MSG_INF)
                 CC.UpdateDB = True
 
                 ' ShowGrid scrolls to _grid1stIndex, so the current scroll position is stored here
@@ -349,7 +349,7 @@ Public Class F3020_Commute
         Dim lngEndLine As Integer
 
         If System.IO.File.Exists(READ_FLNAME) = False Then
-            Call CC.ShowMsg("[" & READ_FLNAME & "]が見つかりません。", "EXC")
+            Call CC.ShowMsg("[" & READ_FLNAME & "]が見つかりません。", CC.MSG_EXC)
             Exit Sub
         End If
 
@@ -366,7 +366,7 @@ Public Class F3020_Commute
             Catch ex As Exception
                 xlApp.Quit()
                 xlApp = Nothing
-                Call CC.ShowMsg("[交通費原紙.xls]を閉じてください。", "EXC")
+                Call CC.ShowMsg("[交通費原紙.xls]を閉じてください。", CC.MSG_EXC)
                 Exit Sub
             End Try
             ' Alerts are off so SaveAs can overwrite an existing 交通費.xls without a prompt
@@ -383,7 +383,7 @@ Public Class F3020_Commute
                 xlBook = Nothing
                 xlApp.Quit()
                 xlApp = Nothing
-                Call CC.ShowMsg("[交通費.xls]を閉じてください。", "EXC")
+                Call CC.ShowMsg("[交通費.xls]を閉じてください。", CC.MSG_EXC)
                 Exit Sub
             End Try
             xlApp.DisplayAlerts = True         '「上書きしますか？」メッセージ表示
@@ -419,7 +419,7 @@ Public Class F3020_Commute
             xlApp.Quit()
             xlApp = Nothing
 
-            Call CC.ShowMsg("印刷を終了しました。", "INF")
+            Call CC.ShowMsg("印刷を終了しました。", CC.MSG_INF)
 
         Catch ex As Exception
 

@@ -166,7 +166,7 @@ Public Class F3030_GeneralLedger
         Dim inFile As String = CC.FILE_FOLDER & "総勘定元帳原紙.xls"
 
         If Not System.IO.File.Exists(inFile) Then
-            CC.ShowMsg("[" & inFile & "]が見つかりません。", "EXC")
+            CC.ShowMsg("[" & inFile & "]が見つかりません。", CC.MSG_EXC)
             Exit Sub
         End If
 
@@ -184,7 +184,7 @@ Public Class F3030_GeneralLedger
             Catch ex As Exception
                 xlApl.Quit()
                 xlApl = Nothing
-                CC.ShowMsg("[総勘定元帳原紙.xls]を閉じてください。", "EXC")
+                CC.ShowMsg("[総勘定元帳原紙.xls]を閉じてください。", CC.MSG_EXC)
                 Exit Sub
             End Try
             ' Suppresses the overwrite prompt when the output file already exists.
@@ -199,7 +199,7 @@ Public Class F3030_GeneralLedger
 
                 xlApl.Quit()
                 xlApl = Nothing
-                CC.ShowMsg("[総勘定元帳.xls]を閉じてください。", "EXC")
+                CC.ShowMsg("[総勘定元帳.xls]を閉じてください。", CC.MSG_EXC)
                 Exit Sub
             End Try
             xlApl.DisplayAlerts = True
@@ -241,7 +241,7 @@ Public Class F3030_GeneralLedger
             xlApl.Quit()
             xlApl = Nothing
 
-            CC.ShowMsg("印刷を終了しました。", "INF")
+            CC.ShowMsg("印刷を終了しました。", CC.MSG_INF)
 
         Catch ex As Exception
             ' On any error, all workbooks are closed without prompts and Excel quits so no hidden

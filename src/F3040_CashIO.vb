@@ -142,7 +142,7 @@ Public Class F3040_CashIO
         Dim mstrFileG As String = FILE_FOLDER & "現金出納帳原紙.xls"
 
         If Not System.IO.File.Exists(mstrFileG) Then
-            ShowMsg("[" & mstrFileG & "]が見つかりません。", "EXC")
+            ShowMsg("[" & mstrFileG & "]が見つかりません。", MSG_EXC)
             Exit Sub
         End If
 
@@ -156,7 +156,7 @@ Public Class F3040_CashIO
             Catch ex As Exception
                 mxlApp.Quit()
                 mxlApp = Nothing
-                ShowMsg("[現金出納帳原紙.xls]を閉じてください。", "EXC")
+                ShowMsg("[現金出納帳原紙.xls]を閉じてください。", MSG_EXC)
                 Exit Sub
             End Try
 
@@ -173,7 +173,7 @@ Public Class F3040_CashIO
                 mxlBook = Nothing
                 mxlApp.Quit()
                 mxlApp = Nothing
-                ShowMsg("[現金出納帳.xls]を閉じてください。", "EXC")
+                ShowMsg("[現金出納帳.xls]を閉じてください。", MSG_EXC)
                 Exit Sub
             End Try
             mxlApp.DisplayAlerts = True
@@ -210,7 +210,7 @@ Public Class F3040_CashIO
             mxlApp.DisplayAlerts = True
             mxlApp.Quit()
             mxlApp = Nothing
-            ShowMsg("印刷を終了しました。", "INF")
+            ShowMsg("印刷を終了しました。", MSG_INF)
 
         Catch ex As Exception
             mxlApp.DisplayAlerts = False
@@ -262,7 +262,7 @@ Public Class F3040_CashIO
                 ' the caller has already hidden the grid.
                 If mDT.Rows.Count = 0 Then
                     mStrMsg = mStrYear & "年度は期初設定がされていません。"
-                    ShowMsg(mStrMsg, "EXC")
+                    ShowMsg(mStrMsg, MSG_EXC)
                     Exit Sub
                 End If
                 n = Convert.ToDecimal(mDT.Rows(0)(0))

@@ -65,7 +65,7 @@ Public Class F3100_TBalance
         '作成
         If CreateTB() Then
             msg = _year & "年度の精算表を作成しました。"
-            CC.ShowMsg(msg, "INF")
+            CC.ShowMsg(msg, CC.MSG_INF)
 
             CC.UpdateDB = True
             ShowTB()
@@ -97,7 +97,7 @@ Public Class F3100_TBalance
         Me.btnDelete.Enabled = False
         If DeleteTable() Then
             msg = _year & "年度の精算表を削除しました。"
-            CC.ShowMsg(msg, "INF")
+            CC.ShowMsg(msg, CC.MSG_INF)
 
             CC.UpdateDB = True
 
@@ -135,7 +135,7 @@ Public Class F3100_TBalance
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         '工事中
 
-        CC.ShowMsg("工事中　", "EXC")
+        CC.ShowMsg("工事中　", CC.MSG_EXC)
     End Sub
 
     '**************************************************************************************

@@ -907,7 +907,7 @@ Public Class F3200_BSPL
 
         ' A missing template is reported before Excel is started.
         If Not File.Exists(sourceFile) Then
-            CC.ShowMsg("[" & sourceFile & "]が見つかりません。", "EXC")
+            CC.ShowMsg("[" & sourceFile & "]が見つかりません。", CC.MSG_EXC)
             Exit Sub
         End If
 
@@ -924,7 +924,7 @@ Public Class F3200_BSPL
                 app.Quit()
                 app = Nothing
                 ' An Open failure is reported to the user as the template being open.
-                CC.ShowMsg("[" & tempFile & "]を閉じてください。", "EXC")
+                CC.ShowMsg("[" & tempFile & "]を閉じてください。", CC.MSG_EXC)
                 Exit Sub
             End Try
 
@@ -938,7 +938,7 @@ Public Class F3200_BSPL
                 activeBook = Nothing
                 app.Quit()
                 app = Nothing
-                CC.ShowMsg("[" & outFile & "]を閉じてください。", "EXC")
+                CC.ShowMsg("[" & outFile & "]を閉じてください。", CC.MSG_EXC)
                 Exit Sub
             End Try
 
@@ -1008,7 +1008,7 @@ Public Class F3200_BSPL
             app.Quit()
             app = Nothing
 
-            CC.ShowMsg("印刷を終了しました。", "INF")
+            CC.ShowMsg("印刷を終了しました。", CC.MSG_INF)
         Catch ex As Exception
             app.DisplayAlerts = False
             ' Excel runs hidden, so on any failure its workbooks are closed and it is quit here.

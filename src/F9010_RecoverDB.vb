@@ -49,7 +49,7 @@ Public Class F9010_RecoverDB
             ' read leaves it in place.
             File.Copy(spn, dpn, True)
 
-            CC.ShowMsg("データベースを復元しました。", "INF")
+            CC.ShowMsg("データベースを復元しました。", CC.MSG_INF)
             ' Rebuilding the list clears the selection, so the restore button is disabled to
             ' match.
             SetLbxDB(_apath & SAVE_FOLDER) 'リストボックス再セット

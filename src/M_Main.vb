@@ -35,7 +35,7 @@ Module M_Main
 
                 '二重起動チェック
                 If mt.WaitOne(0, False) = False Then
-                    CC.ShowMsg("アプリケーションは、すでに起動しています。", "EXC")
+                    CC.ShowMsg("アプリケーションは、すでに起動しています。", CC.MSG_EXC)
                     ' End stops the process at once and skips the Using cleanup, so the mutex is
                     ' closed explicitly before each End.
                     mt.Close()
@@ -52,7 +52,7 @@ Module M_Main
                 Dim dbpn As String = CC.FILE_FOLDER & CC.ACCESS_DB
                 ' The program exits before any connection is tried if the file is absent.
                 If File.Exists(dbpn) = False Then
-                    CC.ShowMsg("DBファイルが所定の場所に見つかりません。", "EXC")
+                    CC.ShowMsg("DBファイルが所定の場所に見つかりません。", CC.MSG_EXC)
                     mt.Close()
                     End
 
@@ -64,7 +64,7 @@ Module M_Main
                 'DBに接続できたら
                 If ConnectDB() = False Then
                     '(2012/4/30) メッセージ追加
-                    CC.ShowMsg("DBへの接続ができていません。", "EXC")
+                    CC.ShowMsg("DBへの接続ができていません。", CC.MSG_EXC)
                     mt.Close()
                     End
 
@@ -157,7 +157,7 @@ Module M_Main
                     '科目マスタの特定科目
                     If Count = 0 Then
                         strMsg = "科目マスタに、[売上]などの特定コードが見つかりません。"
-                        CC.ShowMsg(strMsg, "EXC")
+                        CC.ShowMsg(strMsg, CC.MSG_EXC)
                         ' Returns before DBSaveLimit is read.
                         Return False
                     End If
@@ -202,27 +202,27 @@ Module M_Main
             ' Each missing code gets its own message, and all of them are shown before False is
             ' returned.
             If CC.AcCodeCash.Length = 0 Then
-                CC.ShowMsg("科目マスタに、[現金]のコードが見つかりません。", "EXC")
+                CC.ShowMsg("科目マスタに、[現金]のコードが見つかりません。", CC.MSG_EXC)
                 IsSuccess = False
             End If
 
             If CC.AcCodeCommute.Length = 0 Then
-                CC.ShowMsg("科目マスタに、[旅費交通費]のコードが見つかりません。", "EXC")
+                CC.ShowMsg("科目マスタに、[旅費交通費]のコードが見つかりません。", CC.MSG_EXC)
                 IsSuccess = False
             End If
 
             If CC.AcCodeProfitPY.Length = 0 Then
-                CC.ShowMsg("科目マスタに、[前期所得]のコードが見つかりません。", "EXC")
+                CC.ShowMsg("科目マスタに、[前期所得]のコードが見つかりません。", CC.MSG_EXC)
                 IsSuccess = False
             End If
 
             If CC.AcCodeSales.Length = 0 Then
-                CC.ShowMsg("科目マスタに、[売上]のコードが見つかりません。", "EXC")
+                CC.ShowMsg("科目マスタに、[売上]のコードが見つかりません。", CC.MSG_EXC)
                 IsSuccess = False
             End If
 
             If CC.AcCodeShokuti.Length = 0 Then
-                CC.ShowMsg("科目マスタに、[諸口]のコードが見つかりません。", "EXC")
+                CC.ShowMsg("科目マスタに、[諸口]のコードが見つかりません。", CC.MSG_EXC)
                 IsSuccess = False
             End If
 
